@@ -284,7 +284,7 @@ Partial Public Class Form1
 
     Private Sub ProgNstart()
         AP_Command("North")
-        TimeStart = Timer
+        TimeStart = Microsoft.VisualBasic.DateAndTime.Timer
         ' Takes a snapshot so the end of the move can work out the count from the measured time,
         ' not from the tick total.
         NSrealCount = NorthSouthCount
@@ -296,7 +296,7 @@ Partial Public Class Form1
 
     Private Sub ProgNend()
         AP_Command("StopN")
-        TimeEnd = Timer
+        TimeEnd = Microsoft.VisualBasic.DateAndTime.Timer
         If Not CheckBoxFlipNS.Checked Then
             ' Timer gives seconds since midnight, so the held time is turned into milliseconds.
             ' Holding for 1.25 s adds 1250 to the count taken at start, and replaces whatever the
@@ -311,7 +311,7 @@ Partial Public Class Form1
 
     Private Sub ProgSstart()
         AP_Command("South")
-        TimeStart = Timer
+        TimeStart = Microsoft.VisualBasic.DateAndTime.Timer
         NSrealCount = NorthSouthCount
         ProgS = 1000000
         TimerProgS.Enabled = True
@@ -319,7 +319,7 @@ Partial Public Class Form1
 
     Private Sub progSend()
         AP_Command("StopS")
-        TimeEnd = Timer
+        TimeEnd = Microsoft.VisualBasic.DateAndTime.Timer
         If Not CheckBoxFlipNS.Checked Then
             NorthSouthCount = NSrealCount - (1000 * (TimeEnd - TimeStart))
         Else
@@ -331,7 +331,7 @@ Partial Public Class Form1
 
     Private Sub ProgEstart()
         AP_Command("East")
-        TimeStart = Timer
+        TimeStart = Microsoft.VisualBasic.DateAndTime.Timer
         EWrealCount = EastWestCount
         ProgE = 1000000
         TimerProgE.Enabled = True
@@ -339,7 +339,7 @@ Partial Public Class Form1
 
     Private Sub progEend()
         AP_Command("StopE")
-        TimeEnd = Timer
+        TimeEnd = Microsoft.VisualBasic.DateAndTime.Timer
         If Not CheckBoxFlipEW.Checked Then
             EastWestCount = EWrealCount + (1000 * (TimeEnd - TimeStart))
         Else
@@ -351,7 +351,7 @@ Partial Public Class Form1
 
     Private Sub ProgWstart()
         AP_Command("West")
-        TimeStart = Timer
+        TimeStart = Microsoft.VisualBasic.DateAndTime.Timer
         EWrealCount = EastWestCount
         ProgW = 1000000
         TimerProgW.Enabled = True
@@ -359,7 +359,7 @@ Partial Public Class Form1
 
     Private Sub progWend()
         AP_Command("StopW")
-        TimeEnd = Timer
+        TimeEnd = Microsoft.VisualBasic.DateAndTime.Timer
         If Not CheckBoxFlipEW.Checked Then
             EastWestCount = EWrealCount - (1000 * (TimeEnd - TimeStart))
         Else
