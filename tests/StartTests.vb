@@ -4,7 +4,6 @@ Public Class StartTests
     Public Sub Start_ShowsVersionAndPortListWithGroupsDisabled()
         Ui.Run(Sub()
                    Dim f = Ui.MainForm
-                   f.Show()
                    Ui.Pump(100)
                    Assert.Equal("AutoGuider and Focuser Control", f.Text)
                    Assert.Equal("v5.0 ", f.LabelVer.Text)

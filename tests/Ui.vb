@@ -1,6 +1,8 @@
 Imports System.Collections.Concurrent
 Imports System.Threading
 
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Runs every test body on one thread, as the program runs on its one UI thread: My.Forms keeps
 ''' one default instance of each form per thread, and the forms' timers tick only while that
@@ -34,17 +36,61 @@ Public Module Ui
                              done.Set()
                          End Try
                      End Sub)
-            done.Wait()
+            If Not done.Wait(120000) Then Throw New TimeoutException("The UI thread did not finish the test")
         End Using
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 
-    ''' <summary>The program's own main window, as My.Forms creates it.</summary>
+    ''' <summary>The program's own main window, as My.Forms creates it, shown and so loaded.</summary>
     Public ReadOnly Property MainForm As AutoGuider_Port.Form1
         Get
+            AutoGuider_Port.My.MyProject.Forms.Form1.Show()
             Return AutoGuider_Port.My.MyProject.Forms.Form1
         End Get
     End Property
+
+    ''' <summary>
+    ''' The main window shown and connected to the controller stand-in on COM3, which the test command
+    ''' serves in the tests' folder.
+    ''' </summary>
+    Public Function Connected() As AutoGuider_Port.Form1
+        Dim f = MainForm
+        If Not f.SerialPort1.IsOpen Then
+            SelectPort("COM3")
+            f.ConnectToolStripMenuItem.PerformClick()
+            Assert.True(f.SerialPort1.IsOpen, f.TextBox1.Text)
+        End If
+        Return f
+    End Function
+
+    ''' <summary>
+    ''' Disconnects, then waits until the stand-in serves a fresh line under a new link, which a
+    ''' Connect at once would otherwise miss.
+    ''' </summary>
+    Public Sub Disconnect()
+        If Not MainForm.SerialPort1.IsOpen Then Return
+        Dim line As String = LinkMade()
+        MainForm.ConnectToolStripMenuItem.PerformClick()
+        Assert.True(PumpUntil(Function() LinkMade() IsNot Nothing AndAlso LinkMade() <> line AndAlso IO.File.Exists("COM3")), "no fresh line on COM3")
+    End Sub
+
+    Public Sub SelectPort(name As String)
+        MainForm.ToolStripComboBoxCom.SelectedIndex = MainForm.ToolStripComboBoxCom.Items.IndexOf(name)
+    End Sub
+
+    <Runtime.InteropServices.DllImport("libc")>
+    Private Function lstat(path As String, buffer As Byte()) As Integer
+    End Function
+
+    ''' <summary>
+    ''' The link COM3 itself, told apart by its inode and the time it was made (st_ino, st_mtim on
+    ''' x86-64), as a freed inode can come back at once; Nothing when there is no link.
+    ''' </summary>
+    Private Function LinkMade() As String
+        Dim buffer(255) As Byte
+        If lstat("COM3", buffer) <> 0 Then Return Nothing
+        Return BitConverter.ToInt64(buffer, 8) & "@" & BitConverter.ToInt64(buffer, 88) & "." & BitConverter.ToInt64(buffer, 96)
+    End Function
 
     ''' <summary>Pumps messages until the condition holds or the time runs out.</summary>
     Public Function PumpUntil(condition As Func(Of Boolean), Optional timeoutMs As Integer = 5000) As Boolean
