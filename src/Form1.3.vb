@@ -410,6 +410,7 @@ ErrHandle:
             TimerN.Interval = SlewTime
             TimerN.Enabled = True
             TimerS.Enabled = False
+            TimerProgS.Enabled = False
             ' Number of progress ticks left after the first: a 500 ms slew with a 100 ms
             ' TimerProgN interval gives ProgN = 4.
             ProgN = ((SlewTime / TimerProgN.Interval) - 1)
@@ -433,6 +434,7 @@ ErrHandle:
             TimerS.Interval = SlewTime
             TimerS.Enabled = True
             TimerN.Enabled = False
+            TimerProgN.Enabled = False
             ProgS = ((SlewTime / TimerProgS.Interval) - 1)
             TimerProgS.Enabled = True
         End If
@@ -455,6 +457,7 @@ ErrHandle:
             TimerW.Interval = SlewTime
             TimerW.Enabled = True
             TimerE.Enabled = False
+            TimerProgE.Enabled = False
             ProgW = ((SlewTime / TimerProgW.Interval) - 1)
             TimerProgW.Enabled = True
         End If
@@ -475,6 +478,7 @@ ErrHandle:
             TimerE.Interval = SlewTime
             TimerE.Enabled = True
             TimerW.Enabled = False
+            TimerProgW.Enabled = False
             ProgE = ((SlewTime / TimerProgE.Interval) - 1)
             TimerProgE.Enabled = True
         End If

@@ -97,6 +97,7 @@ Partial Public Class Form1
             TimerI.Interval = FocusTime
             TimerI.Enabled = True
             TimerO.Enabled = False
+            TimerProgO.Enabled = False
             ' Number of progress ticks before the progress timer stops itself, matching the move
             ' length.
             ProgI = FocusTime / TimerProgI.Interval - 1
@@ -120,6 +121,7 @@ Partial Public Class Form1
             TimerO.Interval = FocusTime
             TimerO.Enabled = True
             TimerI.Enabled = False
+            TimerProgI.Enabled = False
             ProgO = FocusTime / TimerProgO.Interval - 1
             TimerProgO.Enabled = True
             Return
@@ -345,6 +347,7 @@ Partial Public Class Form1
             TimerI2.Interval = FocusTime2
             TimerI2.Enabled = True
             TimerO2.Enabled = False
+            TimerProgO2.Enabled = False
             ProgI2 = FocusTime2 / TimerProgI2.Interval - 1
             TimerProgI2.Enabled = True
             Return
@@ -366,6 +369,7 @@ Partial Public Class Form1
             TimerO2.Interval = FocusTime2
             TimerO2.Enabled = True
             TimerI2.Enabled = False
+            TimerProgI2.Enabled = False
             ProgO2 = FocusTime2 / TimerProgO2.Interval - 1
             TimerProgO2.Enabled = True
             Return

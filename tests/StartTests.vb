@@ -3,6 +3,9 @@ Public Class StartTests
     <Fact>
     Public Sub Start_ShowsVersionAndPortListWithGroupsDisabled()
         Ui.Run(Sub()
+                   ' A new main window, as at start: My.Forms makes one again once the old one is let go.
+                   Ui.Disconnect()
+                   AutoGuider_Port.My.MyProject.Forms.Form1 = Nothing
                    Dim f = Ui.MainForm
                    Ui.Pump(100)
                    Assert.Equal("AutoGuider and Focuser Control", f.Text)

@@ -74,6 +74,33 @@ Public Module Ui
         Assert.True(PumpUntil(Function() LinkMade() IsNot Nothing AndAlso LinkMade() <> line AndAlso IO.File.Exists("COM3")), "no fresh line on COM3")
     End Sub
 
+    ''' <summary>
+    ''' Connected, with the status text cleared, timed moves, R. NS and R. EW off, and every counter
+    ''' at zero.
+    ''' </summary>
+    Public Function Fresh() As AutoGuider_Port.Form1
+        Dim f = Connected()
+        f.CheckBoxSlewTime.Checked = False
+        f.CheckBoxFocusTime.Checked = False
+        f.CheckBoxFlipNS.Checked = False
+        f.CheckBoxFlipEW.Checked = False
+        f.ButtonClearSlew.PerformClick()
+        f.ButtonClearFocus.PerformClick()
+        f.ButtonClearFocus2.PerformClick()
+        f.TextBox1.Text = ""
+        Return f
+    End Function
+
+    ''' <summary>The number a counter box shows, without its direction.</summary>
+    Public Function Count(box As TextBox) As Integer
+        Return CInt(box.Text.Split(" "c)(0))
+    End Function
+
+    ''' <summary>Pumps until the status text holds the given line.</summary>
+    Public Sub AwaitText(line As String, Optional timeoutMs As Integer = 5000)
+        Assert.True(PumpUntil(Function() MainForm.TextBox1.Text.Contains(line), timeoutMs), "no """ & line & """ in: " & MainForm.TextBox1.Text)
+    End Sub
+
     Public Sub SelectPort(name As String)
         MainForm.ToolStripComboBoxCom.SelectedIndex = MainForm.ToolStripComboBoxCom.Items.IndexOf(name)
     End Sub
@@ -102,6 +129,27 @@ Public Module Ui
         Loop While watch.ElapsedMilliseconds < timeoutMs
         Return condition()
     End Function
+
+    ''' <summary>Presses the mouse on a button, as a user holding it down; Release lets it go.</summary>
+    Public Sub Press(button As Control)
+        Raise(button, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+    End Sub
+
+    Public Sub Release(button As Control)
+        Raise(button, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+    End Sub
+
+    ''' <summary>Presses and lets go a key on KeyControl, the button that takes the keys.</summary>
+    Public Sub Key(code As Keys, Optional heldMs As Integer = 0)
+        Dim keyControl = GetType(AutoGuider_Port.Form1).GetProperty("KeyControl", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(MainForm)
+        Raise(keyControl, "OnKeyDown", New KeyEventArgs(code))
+        Pump(heldMs)
+        Raise(keyControl, "OnKeyUp", New KeyEventArgs(code))
+    End Sub
+
+    Private Sub Raise(target As Object, handler As String, e As EventArgs)
+        GetType(Control).GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, {e})
+    End Sub
 
     Public Sub Pump(ms As Integer)
         PumpUntil(Function() False, ms)
