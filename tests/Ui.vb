@@ -11,6 +11,7 @@ Imports System.Threading
 Public Module Ui
     Private ReadOnly Work As New BlockingCollection(Of Action)
     Private ReadOnly Worker As Thread = StartWorker()
+    Private LastLine As String
 
     Private Function StartWorker() As Thread
         Dim t As New Thread(Sub()
@@ -56,6 +57,10 @@ Public Module Ui
     Public Function Connected() As AutoGuider_Port.Form1
         Dim f = MainForm
         If Not f.SerialPort1.IsOpen Then
+            ' After a disconnect the stand-in serves a fresh line under a new link, which a Connect
+            ' at once would otherwise miss.
+            Assert.True(PumpUntil(Function() LinkMade() IsNot Nothing AndAlso LinkMade() <> LastLine AndAlso IO.File.Exists("COM3")), "no fresh line on COM3")
+            LastLine = LinkMade()
             SelectPort("COM3")
             f.ConnectToolStripMenuItem.PerformClick()
             Assert.True(f.SerialPort1.IsOpen, f.TextBox1.Text)
@@ -63,15 +68,8 @@ Public Module Ui
         Return f
     End Function
 
-    ''' <summary>
-    ''' Disconnects, then waits until the stand-in serves a fresh line under a new link, which a
-    ''' Connect at once would otherwise miss.
-    ''' </summary>
     Public Sub Disconnect()
-        If Not MainForm.SerialPort1.IsOpen Then Return
-        Dim line As String = LinkMade()
-        MainForm.ConnectToolStripMenuItem.PerformClick()
-        Assert.True(PumpUntil(Function() LinkMade() IsNot Nothing AndAlso LinkMade() <> line AndAlso IO.File.Exists("COM3")), "no fresh line on COM3")
+        If MainForm.SerialPort1.IsOpen Then MainForm.ConnectToolStripMenuItem.PerformClick()
     End Sub
 
     ''' <summary>
@@ -90,6 +88,13 @@ Public Module Ui
         f.TextBox1.Text = ""
         Return f
     End Function
+
+    ''' <summary>The Timed Focus ms box, which the form keeps Private.</summary>
+    Public WriteOnly Property FocusMs As Integer
+        Set(value As Integer)
+            CType(MainForm.Controls.Find("NumericUpDownFocus", True)(0), NumericUpDown).Value = value
+        End Set
+    End Property
 
     ''' <summary>The number a counter box shows, without its direction.</summary>
     Public Function Count(box As TextBox) As Integer
@@ -141,11 +146,22 @@ Public Module Ui
 
     ''' <summary>Presses and lets go a key on KeyControl, the button that takes the keys.</summary>
     Public Sub Key(code As Keys, Optional heldMs As Integer = 0)
-        Dim keyControl = GetType(AutoGuider_Port.Form1).GetProperty("KeyControl", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(MainForm)
-        Raise(keyControl, "OnKeyDown", New KeyEventArgs(code))
+        KeyDown(code)
         Pump(heldMs)
-        Raise(keyControl, "OnKeyUp", New KeyEventArgs(code))
+        KeyUp(code)
     End Sub
+
+    Public Sub KeyDown(code As Keys)
+        Raise(KeyControl, "OnKeyDown", New KeyEventArgs(code))
+    End Sub
+
+    Public Sub KeyUp(code As Keys)
+        Raise(KeyControl, "OnKeyUp", New KeyEventArgs(code))
+    End Sub
+
+    Private Function KeyControl() As Object
+        Return GetType(AutoGuider_Port.Form1).GetProperty("KeyControl", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(MainForm)
+    End Function
 
     Private Sub Raise(target As Object, handler As String, e As EventArgs)
         GetType(Control).GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, {e})
