@@ -1,7 +1,7 @@
 #!/usr/bin/env bash
-# Stand-in for the AGF controller on a COM port. Builds, when missing, the serial cable stand-in
-# (bin/libnomodem.so, preloaded into the program) and the controller stand-in (AgfController),
-# then serves a pseudo-terminal linked as FOLDER/PORT, where the program's SerialPort opens
+# Stand-in for the AGF controller on a COM port. Builds, when missing or older than their source,
+# the serial cable stand-in (bin/libnomodem.so, preloaded into the program) and the controller
+# stand-in (AgfController), then serves a pseudo-terminal linked as FOLDER/PORT, where the program's SerialPort opens
 # PORT, and starts a fresh controller each time the program opens the port.
 #
 #   agf-controller.sh [PORT [FOLDER [COMMAND...]]]     (defaults: COM3 in the current folder)
@@ -15,11 +15,11 @@ folder=${2:-.}
 shift $(($# < 2 ? $# : 2))
 lib=$stubs/bin/libnomodem.so
 exe=$stubs/bin/AgfController/AgfController.exe
-if [ ! -f "$lib" ]; then
+if [ ! "$lib" -nt "$stubs/nomodem.c" ]; then
     mkdir -p "$stubs/bin"
     gcc -shared -fPIC -O2 -o "$lib" "$stubs/nomodem.c" -ldl
 fi
-[ -f "$exe" ] || dotnet build "$stubs/AgfController" -o "$stubs/bin/AgfController" >&2
+[ "$exe" -nt "$stubs/AgfController/AgfController.vb" ] || dotnet build "$stubs/AgfController" -o "$stubs/bin/AgfController" >&2
 mkdir -p "$folder"
 
 serve() {

@@ -51,7 +51,7 @@ Public Class GuideTests
                        f.TimedGudingBeepToolStripMenuItem.PerformClick()
                    End Try
                    Assert.Equal("-600 S", f.TextBoxNScount.Text)
-                   Assert.True(Ui.PumpUntil(Function() IO.File.Exists(sound.FullName)), "the ding did not play")
+                   Assert.True(Ui.PumpUntil(Function() IO.File.Exists(sound.FullName) AndAlso New IO.FileInfo(sound.FullName).Length > 0), "the ding did not play")
                End Sub)
     End Sub
 

@@ -23,20 +23,17 @@ Module AgfController
 
     Sub Main()
         Dim input As Stream = Console.OpenStandardInput()
-        Dim command As StringBuilder = Nothing
+        Dim command As New StringBuilder()
         Output.WriteLine("AGF controller stand-in ready")
         Do
             Dim b As Integer = input.ReadByte()
             If b < 0 Then Exit Do
-            Dim c As Char = ChrW(b)
-            If c = ":"c Then
-                command = New StringBuilder(":")
-            ElseIf command IsNot Nothing Then
-                command.Append(c)
-                If c = "#"c Then
-                    Output.WriteLine(Answer(command.ToString()))
-                    command = Nothing
-                End If
+            ' A command starts at ":" and ends at "#"; whatever else ends at "#" is answered too.
+            If b = AscW(":"c) Then command.Clear()
+            command.Append(ChrW(b))
+            If b = AscW("#"c) Then
+                Output.WriteLine(Answer(command.ToString()))
+                command.Clear()
             End If
         Loop
     End Sub
@@ -44,6 +41,7 @@ Module AgfController
     ''' <summary>Carries out one command and returns the state it leaves.</summary>
     Function Answer(command As String) As String
         If DebugOn Then Console.Error.WriteLine(command)
+        If Not command.StartsWith(":") Then Return "Unknown command " & command
         Dim body As String = command.Substring(1, command.Length - 2)
         Dim focus As Match = Regex.Match(body, "^([FO])(Q|[-+](\d{4})?)$")
         If body.Length = 2 AndAlso (body(0) = "M"c OrElse body(0) = "Q"c) AndAlso LineOn.ContainsKey(body(1)) Then
