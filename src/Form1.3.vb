@@ -360,15 +360,19 @@ ErrHandle:
     Private Sub StopAny()
         ' Each stop button is clicked only when something is running, so no stop command is sent
         ' needlessly.
-        If TimerN.Enabled Or TimerS.Enabled Or TimerE.Enabled Or TimerW.Enabled Then
+        If TimerN.Enabled Or TimerS.Enabled Or TimerE.Enabled Or TimerW.Enabled Or
+            TimerHomeN.Enabled Or TimerHomeS.Enabled Or TimerHomeE.Enabled Or TimerHomeW.Enabled Then
             ButtonSlewStop.PerformClick()
         End If
-        If TimerI.Enabled Or TimerO.Enabled Or RunFocusMotors.Motor1Run Then
+        If TimerI.Enabled Or TimerO.Enabled Or TimerHomeI.Enabled Or TimerHomeO.Enabled Or RunFocusMotors.Motor1Run Then
             ButtonFocusStop.PerformClick()
+            If RunFocusMotors.Motor1Run Then RunFocusMotors.ButtonMotor1.PerformClick()
         End If
-        If TimerI2.Enabled Or TimerO2.Enabled Or RunFocusMotors.Motor2Run Then
+        If TimerI2.Enabled Or TimerO2.Enabled Or TimerHomeI2.Enabled Or TimerHomeO2.Enabled Or RunFocusMotors.Motor2Run Then
             ButtonFocusStop2.PerformClick()
+            If RunFocusMotors.Motor2Run Then RunFocusMotors.ButtonMotor2.PerformClick()
         End If
+        If Playback Then ButtonPlayStop.PerformClick()
     End Sub
 
     Private Sub ButtonSlewStop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSlewStop.Click

@@ -14,6 +14,7 @@ Public Class Form_Search
     Private Sub Form_Search_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         SlewMs.Value = Form1.SearchMs
         DelayMS.Value = Form1.SearchDelay
+        ButtonStart.Enabled = Form1.SerialPort1.IsOpen
     End Sub
 
     Private Sub Form_Search_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing

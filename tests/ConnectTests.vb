@@ -54,4 +54,34 @@ Public Class ConnectTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub Disconnect_StopsHomeMotorRunsAndPlayback()
+        Ui.Run(Sub()
+                   Dim f = Ui.Fresh()
+                   f.CheckBoxSlewTime.Checked = True
+                   f.NumericUpDownSlew.Value = 300
+                   f.ButtonRecStart.PerformClick()
+                   f.ButtonE.PerformClick()
+                   Ui.AwaitText("East off")
+                   f.ButtonRecStop.PerformClick()
+                   f.CheckBoxPlayLoop.Checked = True
+                   f.ButtonPlayStart.PerformClick()
+                   f.NumericUpDownSlew.Value = 5000
+                   f.ButtonN.PerformClick()
+                   Ui.AwaitText("North off", 8000)
+                   f.ButtonHome.PerformClick()
+                   Dim motors = AutoGuider_Port.My.MyProject.Forms.RunFocusMotors
+                   motors.Show()
+                   motors.ButtonMotor1.PerformClick()
+                   f.CheckBoxPlayLoop.Checked = False
+
+                   Ui.Disconnect()
+                   Ui.Pump(1500)
+                   Assert.Equal("Connect", f.ConnectToolStripMenuItem.Text)
+                   Assert.DoesNotContain("COM port removed", f.TextBox1.Text)
+                   Assert.False(f.TimerHomeS.Enabled Or f.TimerPlayback.Enabled Or motors.Motor1Run)
+                   motors.Hide()
+               End Sub)
+    End Sub
+
 End Class

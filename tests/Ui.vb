@@ -89,6 +89,22 @@ Public Module Ui
         Return f
     End Function
 
+    ''' <summary>
+    ''' Answers the next modal window (message box or dialog) as a user would, once it is up: first
+    ''' the given step, then the given result.
+    ''' </summary>
+    Public Sub Answer(result As DialogResult, Optional first As Action = Nothing)
+        Dim watch As New Windows.Forms.Timer With {.Interval = 50}
+        AddHandler watch.Tick, Sub()
+                                   Dim modal = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(form) form.Modal)
+                                   If modal Is Nothing Then Return
+                                   watch.Dispose()
+                                   If first IsNot Nothing Then first()
+                                   modal.DialogResult = result
+                               End Sub
+        watch.Start()
+    End Sub
+
     ''' <summary>The Timed Focus ms box, which the form keeps Private.</summary>
     Public WriteOnly Property FocusMs As Integer
         Set(value As Integer)
