@@ -5,12 +5,7 @@ Public Class GuideTests
     Public Sub HeldNorth_SendsMoveThenStop_AndCountsTheHeldTime()
         Ui.Run(Sub()
                    Dim f = Ui.Fresh()
-                   ' The move runs from the press, whose command is answered before the button is let go.
-                   Dim held = Diagnostics.Stopwatch.StartNew()
-                   Ui.Press(f.ButtonN)
-                   Ui.Pump(1000)
-                   Dim heldMs = held.ElapsedMilliseconds
-                   Ui.Release(f.ButtonN)
+                   Dim heldMs = Ui.Hold(f.ButtonN, 1000)
                    Assert.Contains("AGF --> North" & vbNewLine & "AGF <-- North on", f.TextBox1.Text)
                    Assert.Contains("AGF --> StopN" & vbNewLine & "AGF <-- North off", f.TextBox1.Text)
                    Assert.InRange(Ui.Count(f.TextBoxNScount), heldMs - 20, heldMs + 80)
@@ -23,11 +18,7 @@ Public Class GuideTests
         Ui.Run(Sub()
                    Dim f = Ui.Fresh()
                    f.CheckBoxFlipEW.Checked = True
-                   Dim held = Diagnostics.Stopwatch.StartNew()
-                   Ui.Press(f.ButtonW)
-                   Ui.Pump(800)
-                   Dim heldMs = held.ElapsedMilliseconds
-                   Ui.Release(f.ButtonW)
+                   Dim heldMs = Ui.Hold(f.ButtonW, 800)
                    Assert.Contains("East on", f.TextBox1.Text)
                    Assert.Contains("East off", f.TextBox1.Text)
                    Assert.InRange(Ui.Count(f.TextBoxEWcount), heldMs - 20, heldMs + 80)

@@ -59,8 +59,12 @@ Public Module Ui
         If Not f.SerialPort1.IsOpen Then
             ' After a disconnect the stand-in serves a fresh line under a new link, which a Connect
             ' at once would otherwise miss.
-            Assert.True(PumpUntil(Function() LinkMade() IsNot Nothing AndAlso LinkMade() <> LastLine AndAlso IO.File.Exists("COM3")), "no fresh line on COM3")
-            LastLine = LinkMade()
+            Dim line As String = Nothing
+            Assert.True(PumpUntil(Function()
+                                      line = LinkMade()
+                                      Return line IsNot Nothing AndAlso line <> LastLine AndAlso IO.File.Exists("COM3")
+                                  End Function), "no fresh line on COM3")
+            LastLine = line
             SelectPort("COM3")
             f.ConnectToolStripMenuItem.PerformClick()
             Assert.True(f.SerialPort1.IsOpen, f.TextBox1.Text)
@@ -159,6 +163,19 @@ Public Module Ui
     Public Sub Release(button As Control)
         Raise(button, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
     End Sub
+
+    ''' <summary>
+    ''' Holds a button down for about the given time and returns how long it was held in ms. The move
+    ''' runs from the press, whose command is answered before the button is let go.
+    ''' </summary>
+    Public Function Hold(button As Control, ms As Integer) As Long
+        Dim held = Diagnostics.Stopwatch.StartNew()
+        Press(button)
+        Pump(ms)
+        Dim heldMs = held.ElapsedMilliseconds
+        Release(button)
+        Return heldMs
+    End Function
 
     ''' <summary>Presses and lets go a key on KeyControl, the button that takes the keys.</summary>
     Public Sub Key(code As Keys, Optional heldMs As Integer = 0)
