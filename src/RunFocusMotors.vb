@@ -43,6 +43,11 @@ Public Class RunFocusMotors
 
     Private Sub RunFocusMotors_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         StopMotors()
+        ' The window's X hides it as Close does, so its settings and enabled buttons stay.
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            Hide()
+        End If
     End Sub
 
     Private Sub StopMotors()

@@ -47,4 +47,21 @@ Public Class RunFocusMotorsTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub ClosingWithTheX_KeepsTheRunTimeAndTheEnabledButtons()
+        Ui.Run(Sub()
+                   Dim f = Ui.Fresh()
+                   Dim motors = MotorsWindow()
+                   motors.NumericUpDownRun.Value = 1500
+                   motors.Close()
+                   f.RunFocusMotorsMenuButton.PerformClick()
+                   motors = AutoGuider_Port.My.MyProject.Forms.RunFocusMotors
+                   Assert.True(motors.Visible And motors.ButtonMotor1.Enabled)
+                   Assert.Equal(1500, motors.NumericUpDownRun.Value)
+                   motors.ButtonMotor1.PerformClick()
+                   Assert.Contains("Focus 1 runs in", f.TextBox1.Text)
+                   motors.ButtonClose.PerformClick()
+               End Sub)
+    End Sub
+
 End Class
