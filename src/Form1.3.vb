@@ -329,8 +329,9 @@ ErrHandle:
 
     Private Sub SaveSettings()
 
-        My.Settings.SizeHeight = Me.Height
-        My.Settings.SizeWidth = Me.Width
+        ' While shrunk, the size that Restore puts back is saved.
+        My.Settings.SizeHeight = If(Shrink_Width, Form_Height_Save, Me.Height)
+        My.Settings.SizeWidth = If(Shrink_Width, Form_Width_Save, Me.Width)
         ' Saves the whole item text, including any device description; Load matches it against the
         ' rebuilt list.
         My.Settings.ComPort = ToolStripComboBoxCom.Items(ToolStripComboBoxCom.SelectedIndex)

@@ -39,6 +39,7 @@ Public Class SettingsTests
                                 f.CheckBoxFocusTime.Checked = True
                                 f.CheckBoxFlipNS.Checked = True
                                 f.ComboBoxDelay.SelectedItem = "750"
+                                Dim size = f.Size
                                 f.ShrinkSaveOnExit.PerformClick()
                                 f.Shrink.PerformClick()
                                 f.AlwaysOnTopToolStripMenuItem.PerformClick()
@@ -57,6 +58,8 @@ Public Class SettingsTests
                                 Assert.False(f.CheckBoxFlipEW.Checked)
                                 Assert.Equal("750", f.ComboBoxDelay.SelectedItem)
                                 Assert.Equal("Restore", f.Shrink.Text)
+                                f.Shrink.PerformClick()
+                                Assert.Equal(size, f.Size)
                                 Assert.True(f.TopMost)
                                 Assert.False(search.Visible)
                                 search = AutoGuider_Port.My.MyProject.Forms.Form_Search
