@@ -43,7 +43,7 @@ Public Class RunFocusMotors
 
     Private Sub RunFocusMotors_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         StopMotors()
-        ' The window's X hides it as Close does, so its settings and enabled buttons stay.
+        ' The window's X hides it as its Close button does, so its values and enabled buttons stay.
         If e.CloseReason = CloseReason.UserClosing Then
             e.Cancel = True
             Hide()
