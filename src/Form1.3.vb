@@ -92,18 +92,17 @@ Partial Public Class Form1
             For Each m As ManagementObject In queryCollection
                 yy = m("Name")
                 ' InStr is 1-based, so CH is the position of "(" in a name such as "USB Serial
-                ' Port (COM3)": CH = 17, the first ")" gives Cut = 22, and the entry becomes "COM3
-                ' USB Serial Port".
+                ' Port (COM3)": CH = 17, the first ")" after it gives Cut = 22, and the entry
+                ' becomes "COM3     USB Serial Port".
                 CH = InStr(yy, "(COM", CompareMethod.Binary)
                 ' Devices whose Status is not "OK" are treated as having no COM port and are left
                 ' out.
                 If m("Status") <> "OK" Then CH = 0
                 If CH > 0 Then
-                    Cut = InStr(yy, ")", CompareMethod.Binary)
+                    Cut = InStr(CH, yy, ")", CompareMethod.Binary)
                     ' The port name goes first, followed by five spaces, so Connect can take it
-                    ' back with Left(..., 6) and Trim. Mid(yy, 1, CH - 2) also drops the space
-                    ' before "(".
-                    alist.Add((Mid(yy, CH + 1, Cut - CH - 1) + "     " + Mid(yy, 1, CH - 2)))
+                    ' back with Left(..., 6) and Trim. Trim also drops the space before "(".
+                    alist.Add((Mid(yy, CH + 1, Cut - CH - 1) + "     " + Trim(Mid(yy, 1, CH - 1))))
                 End If
             Next
             ' Sorted as text, so COM10 comes before COM3.
@@ -192,12 +191,15 @@ Partial Public Class Form1
         Dim longest_width As Integer
         Dim dropdown_width As Integer
         ' The 1×1 bitmap only supplies a Graphics to measure text with.
-        Dim g As Graphics = Graphics.FromImage(New Bitmap(1, 1))
+        Dim bmp As New Bitmap(1, 1)
+        Dim g As Graphics = Graphics.FromImage(bmp)
         For Each item_obj As Object In combo.Items
             Dim item_txt As String = item_obj.ToString()
             Dim item_width As Integer = CInt(g.MeasureString(item_txt, combo.Font).Width)
             If item_width > longest_width Then longest_width = item_width
         Next
+        g.Dispose()
+        bmp.Dispose()
 
         ' Adds room for the scroll bar the drop-down shows when it has more items than
         ' MaxDropDownItems. That is always the case here because of the 255 fixed entries.
@@ -294,12 +296,18 @@ ErrHandle:
         Select Case answer
             Case vbYes
                 SaveSettings()
+                ' Moves are stopped while the port is still open to send the stop commands.
+                StopAny()
                 If SerialPort1.IsOpen Then SerialPort1.Close()
                 ' Keeps FormClosing, which Application.Exit raises, from saving again; this is
                 ' what lets No exit without saving.
                 ExitButtonPressed = True
                 Application.Exit()
             Case vbNo
+                ' SaveSettings closes the Search window for Yes. Closing it ends a running search
+                ' while the port is open, and before Application.Exit disposes this form.
+                If Form_Search.Visible Then Form_Search.Close()
+                StopAny()
                 If SerialPort1.IsOpen Then SerialPort1.Close()
                 ExitButtonPressed = True
                 Application.Exit()

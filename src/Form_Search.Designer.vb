@@ -119,6 +119,7 @@ Partial Class Form_Search
         Me.SlewMs.Increment = New Decimal(New Integer() {500, 0, 0, 0})
         Me.SlewMs.Location = New System.Drawing.Point(15, 26)
         Me.SlewMs.Maximum = New Decimal(New Integer() {60000, 0, 0, 0})
+        Me.SlewMs.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
         Me.SlewMs.Name = "SlewMs"
         Me.SlewMs.Size = New System.Drawing.Size(82, 22)
         Me.SlewMs.TabIndex = 39

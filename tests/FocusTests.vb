@@ -59,13 +59,27 @@ Public Class FocusTests
                    f.CheckBoxFocusTime.Checked = True
                    Ui.FocusMs = 5000
                    f.ButtonOut.PerformClick()
+                   f.ButtonOut2.PerformClick()
                    Ui.Pump(700)
                    Dim before As Integer = Ui.Count(f.TextBoxIOcount)
+                   Dim before2 As Integer = Ui.Count(f.TextBoxIOcount2)
                    Ui.FocusMs = 500
                    f.ButtonIn.PerformClick()
-                   Ui.AwaitText("Focus 1 runs in for 500 steps")
+                   f.ButtonIn2.PerformClick()
+                   Ui.AwaitText("Focus 2 runs in for 500 steps")
                    Ui.Pump(5000)
                    Assert.Equal(before - 500, Ui.Count(f.TextBoxIOcount))
+                   Assert.Equal(before2 - 500, Ui.Count(f.TextBoxIOcount2))
+
+                   Ui.FocusMs = 5000
+                   f.ButtonIn2.PerformClick()
+                   Ui.Pump(700)
+                   before2 = Ui.Count(f.TextBoxIOcount2)
+                   Ui.FocusMs = 500
+                   f.ButtonOut2.PerformClick()
+                   Ui.AwaitText("Focus 2 runs out for 500 steps")
+                   Ui.Pump(5000)
+                   Assert.Equal(before2 + 500, Ui.Count(f.TextBoxIOcount2))
                End Sub)
     End Sub
 

@@ -32,6 +32,11 @@ Public Class SearchTests
                    Assert.Equal("Search stopped", search.ToolStripStatusLabel1.Text)
                    Assert.Equal(SystemColors.Control, search.LabelN.BackColor)
                    Assert.False(search.Timer1.Enabled Or search.StopSearch)
+
+                   search.SlewMs.DownButton()
+                   search.ButtonStart.PerformClick()
+                   Assert.True(search.Timer1.Enabled)
+                   search.ButtonStart.PerformClick()
                End Sub)
     End Sub
 

@@ -81,17 +81,26 @@ Public Class SettingsTests
                                 f.ExitToolStripMenuItem.PerformClick()
                                 Assert.True(f.Visible And f.SerialPort1.IsOpen)
 
+                                f.CheckBoxFocusTime.Checked = True
+                                f.ButtonIn2.PerformClick()
+                                AutoGuider_Port.My.MyProject.Forms.Form_Search.Show()
+                                AutoGuider_Port.My.MyProject.Forms.Form_Search.ButtonStart.PerformClick()
                                 Ui.Answer(DialogResult.No)
                                 f.ExitToolStripMenuItem.PerformClick()
                                 Assert.True(f.IsDisposed)
+                                Assert.Contains("Guide lines all off", f.TextBox1.Text)
+                                Assert.EndsWith("Focus 2 stopped" & vbCrLf & vbNewLine, f.TextBox1.Text)
                                 f = NextStart()
                                 Assert.Equal(1000, f.NumericUpDownSlew.Value)
 
                                 f = Ui.Fresh()
                                 f.NumericUpDownSlew.Value = 888
+                                f.CheckBoxSlewTime.Checked = True
+                                f.ButtonN.PerformClick()
                                 Ui.Answer(DialogResult.Yes)
                                 f.ExitToolStripMenuItem.PerformClick()
                                 Assert.True(f.IsDisposed)
+                                Assert.EndsWith("Guide lines all off" & vbCrLf & vbNewLine, f.TextBox1.Text)
                                 f = NextStart()
                                 Assert.Equal(888, f.NumericUpDownSlew.Value)
 
