@@ -1,9 +1,11 @@
+Option Explicit On
 Imports System.Threading
 Imports System.Media
 Imports System.Timers
 Imports System.IO
 Imports System.IO.Ports
 Imports System.Management
+Imports System.ComponentModel 'ISynchronizeInvoke class
 
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
