@@ -4,8 +4,6 @@ Imports System.Threading
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    'Global variables
-
     ''' <summary>
     ''' Counts up by one tick interval per tick while focus motor 1 runs out; ProgO holds the ticks
     ''' left before this timer stops itself.
@@ -14,13 +12,12 @@ Partial Public Class Form1
         ' With ProgO = FocusTime / Interval - 1, e.g. 2000 ms and a 100 ms interval gives 19, so
         ' this branch runs on the 20th tick, after 2000 ms.
         If ProgO <= 0 Then
-                TimerProgO.Enabled = False
-                InOutCount -= FocusTime
+            TimerProgO.Enabled = False
+            InOutCount -= FocusTime
         End If
         InOutCount += TimerProgO.Interval
         UpdateFocuscount()
         ProgO -= 1
-        Return
     End Sub
 
     ''' <summary>
@@ -38,7 +35,6 @@ Partial Public Class Form1
         ' WaitToComplete blocks the UI thread until the sound ends, so no other timer tick or
         ' click is handled meanwhile.
         If Ding Then My.Computer.Audio.Play(My.Resources.ding, AudioPlayMode.WaitToComplete)
-        Return
     End Sub
 
     Private Sub TimerHomeO_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TimerHomeO.Tick
@@ -48,30 +44,26 @@ Partial Public Class Form1
         InOutCount = 0
         UpdateFocuscount()
         If Ding Then My.Computer.Audio.Play(My.Resources.ding, AudioPlayMode.WaitToComplete)
-        Return
     End Sub
 
     Private Sub ZeroCounterFocus()
         InOutCount = 0
         TextBoxIOcount.Text = InOutCount
-        Return
     End Sub
 
     ''' <summary>
     ''' A negative count is shown as In; zero and positive counts are shown as Out.
     ''' </summary>
     Private Sub UpdateFocuscount()
-            If InOutCount < 0 Then
-                TextBoxIOcount.Text = InOutCount & " In"
-            Else
-                TextBoxIOcount.Text = InOutCount & " Out"
-            End If
-        Return
+        If InOutCount < 0 Then
+            TextBoxIOcount.Text = InOutCount & " In"
+        Else
+            TextBoxIOcount.Text = InOutCount & " Out"
+        End If
     End Sub
 
     Private Sub ButtonClearFocus_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonClearFocus.Click
         ZeroCounterFocus()
-        Return
     End Sub
 
     ''' <summary>
@@ -86,7 +78,7 @@ Partial Public Class Form1
                 AP_Command("StopF")
             End If
             ' Timer.Interval rejects values below 1, so the focus time must be at least 1 ms.
-            FocusTime = Convert.ToInt32(NumericUpDownFocus.Value)
+            FocusTime = NumericUpDownFocus.Value
             ' Target position when the move ends: e.g. count 500 and focus time 2000 gives -1500.
             IOrealCount = InOutCount - FocusTime
             If FocusTime < 10000 Then 'it is possible for a AP_Callback to stop the focus motor
@@ -102,7 +94,6 @@ Partial Public Class Form1
             ' length.
             ProgI = FocusTime / TimerProgI.Interval - 1
             TimerProgI.Enabled = True
-            Return
         End If
     End Sub
 
@@ -111,7 +102,7 @@ Partial Public Class Form1
             If TimerI.Enabled Then
                 AP_Command("StopF")
             End If
-            FocusTime = Convert.ToInt32(NumericUpDownFocus.Value)
+            FocusTime = NumericUpDownFocus.Value
             IOrealCount = InOutCount + FocusTime
             If FocusTime < 10000 Then
                 AP_Command("OutS") 'Low speed
@@ -124,7 +115,6 @@ Partial Public Class Form1
             TimerProgI.Enabled = False
             ProgO = FocusTime / TimerProgO.Interval - 1
             TimerProgO.Enabled = True
-            Return
         End If
     End Sub
 
@@ -148,7 +138,6 @@ Partial Public Class Form1
             ProgO = TimerHomeO.Interval / TimerProgO.Interval - 1
             TimerProgO.Enabled = True
         End If
-        Return
     End Sub
 
     ''' <summary>
@@ -163,35 +152,30 @@ Partial Public Class Form1
         TimerProgI.Enabled = False
         TimerProgO.Enabled = False
         AP_Command("StopF")
-        Return
     End Sub
 
     Private Sub ButtonIn_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonIn.MouseDown
         If CheckBoxFocusTime.Checked = False Then
             ProgIstart()
         End If
-        Return
     End Sub
 
     Private Sub ButtonIn_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonIn.MouseUp
         If CheckBoxFocusTime.Checked = False Then
             ProgIend()
         End If
-        Return
     End Sub
 
     Private Sub ButtonOut_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonOut.MouseDown
         If CheckBoxFocusTime.Checked = False Then
             ProgOstart()
         End If
-        Return
     End Sub
 
     Private Sub ButtonOut_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonOut.MouseUp
         If CheckBoxFocusTime.Checked = False Then
             ProgOend()
         End If
-        Return
     End Sub
 
     ''' <summary>
@@ -204,9 +188,8 @@ Partial Public Class Form1
         IOrealCount = InOutCount
         ' The large count keeps the progress timer from stopping itself while the button is held;
         ' ProgIend disables it on release.
-        ProgI = "1000000" 'make this really big
+        ProgI = 1000000 'make this really big
         TimerProgI.Enabled = True
-        Return
     End Sub
 
     Private Sub ProgIend()
@@ -217,16 +200,14 @@ Partial Public Class Form1
         InOutCount = IOrealCount - 1000 * (TimeEndF - TimeStartF)
         TimerProgI.Enabled = False
         UpdateFocuscount()
-        Return
     End Sub
 
     Private Sub ProgOstart()
         AP_Command("Out")
         TimeStartF = Microsoft.VisualBasic.DateAndTime.Timer
         IOrealCount = InOutCount
-        ProgO = "1000000"
+        ProgO = 1000000
         TimerProgO.Enabled = True
-        Return
     End Sub
 
     Private Sub ProgOend()
@@ -236,7 +217,6 @@ Partial Public Class Form1
         InOutCount = IOrealCount + 1000 * (TimeEndF - TimeStartF)
         TimerProgO.Enabled = False
         UpdateFocuscount()
-        Return
     End Sub
 
     ''' <summary>
@@ -250,7 +230,6 @@ Partial Public Class Form1
         InOutCount2 = IOrealCount2
         UpdateFocuscount2()
         If Ding Then My.Computer.Audio.Play(My.Resources.ding, AudioPlayMode.WaitToComplete)
-        Return
     End Sub
 
     Private Sub TimerO2_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TimerO2.Tick
@@ -260,7 +239,6 @@ Partial Public Class Form1
         InOutCount2 = IOrealCount2
         UpdateFocuscount2()
         If Ding Then My.Computer.Audio.Play(My.Resources.ding, AudioPlayMode.WaitToComplete)
-        Return
     End Sub
 
     ''' <summary>
@@ -268,24 +246,22 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub TimerProgI2_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TimerProgI2.Tick
         If ProgI2 <= 0 Then
-                TimerProgI2.Enabled = False
-                InOutCount2 += FocusTime2
+            TimerProgI2.Enabled = False
+            InOutCount2 += FocusTime2
         End If
         InOutCount2 -= TimerProgI2.Interval
         UpdateFocuscount2()
         ProgI2 -= 1
-        Return
     End Sub
 
     Private Sub TimerProgO2_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TimerProgO2.Tick
         If ProgO2 <= 0 Then
-                TimerProgO2.Enabled = False
-                InOutCount2 -= FocusTime2
+            TimerProgO2.Enabled = False
+            InOutCount2 -= FocusTime2
         End If
         InOutCount2 += TimerProgO2.Interval
         UpdateFocuscount2()
         ProgO2 -= 1
-        Return
     End Sub
 
     Private Sub TimerHomeI2_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TimerHomeI2.Tick
@@ -295,7 +271,6 @@ Partial Public Class Form1
         InOutCount2 = 0
         UpdateFocuscount2()
         If Ding Then My.Computer.Audio.Play(My.Resources.ding, AudioPlayMode.WaitToComplete)
-        Return
     End Sub
 
     Private Sub TimerHomeO2_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TimerHomeO2.Tick
@@ -305,27 +280,23 @@ Partial Public Class Form1
         InOutCount2 = 0
         UpdateFocuscount2()
         If Ding Then My.Computer.Audio.Play(My.Resources.ding, AudioPlayMode.WaitToComplete)
-        Return
     End Sub
 
     Private Sub ZeroCounterFocus2()
         InOutCount2 = 0
         TextBoxIOcount2.Text = InOutCount2
-        Return
     End Sub
 
     Private Sub UpdateFocuscount2()
-            If InOutCount2 < 0 Then
-                TextBoxIOcount2.Text = InOutCount2 & " In"
-            Else
-                TextBoxIOcount2.Text = InOutCount2 & " Out"
-            End If
-        Return
+        If InOutCount2 < 0 Then
+            TextBoxIOcount2.Text = InOutCount2 & " In"
+        Else
+            TextBoxIOcount2.Text = InOutCount2 & " Out"
+        End If
     End Sub
 
     Private Sub ButtonClearFocus2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonClearFocus2.Click
         ZeroCounterFocus2()
-        Return
     End Sub
 
     ''' <summary>
@@ -336,7 +307,7 @@ Partial Public Class Form1
             If TimerO2.Enabled Then
                 AP_Command("StopF2")
             End If
-            FocusTime2 = Convert.ToInt32(NumericUpDownFocus.Value)
+            FocusTime2 = NumericUpDownFocus.Value
             ' Target position for motor 2 when TimerI2 fires, applied by TimerI2_Tick.
             IOrealCount2 = InOutCount2 - FocusTime2
             If FocusTime2 < 10000 Then
@@ -350,7 +321,6 @@ Partial Public Class Form1
             TimerProgO2.Enabled = False
             ProgI2 = FocusTime2 / TimerProgI2.Interval - 1
             TimerProgI2.Enabled = True
-            Return
         End If
     End Sub
 
@@ -359,7 +329,7 @@ Partial Public Class Form1
             If TimerI2.Enabled Then
                 AP_Command("StopF2")
             End If
-            FocusTime2 = Convert.ToInt32(NumericUpDownFocus.Value)
+            FocusTime2 = NumericUpDownFocus.Value
             IOrealCount2 = InOutCount2 + FocusTime2
             If FocusTime2 < 10000 Then
                 AP_Command("Out2S")
@@ -372,7 +342,6 @@ Partial Public Class Form1
             TimerProgI2.Enabled = False
             ProgO2 = FocusTime2 / TimerProgO2.Interval - 1
             TimerProgO2.Enabled = True
-            Return
         End If
     End Sub
 
@@ -395,7 +364,6 @@ Partial Public Class Form1
             ProgO2 = TimerHomeO2.Interval / TimerProgO2.Interval - 1
             TimerProgO2.Enabled = True
         End If
-        Return
     End Sub
 
     Private Sub ButtonFocusStop2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonFocusStop2.Click
@@ -406,35 +374,30 @@ Partial Public Class Form1
         TimerProgI2.Enabled = False
         TimerProgO2.Enabled = False
         AP_Command("StopF2")
-        Return
     End Sub
 
     Private Sub ButtonIn2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonIn2.MouseDown
         If CheckBoxFocusTime.Checked = False Then
             ProgIstart2()
         End If
-        Return
     End Sub
 
     Private Sub ButtonIn2_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonIn2.MouseUp
         If CheckBoxFocusTime.Checked = False Then
             ProgIend2()
         End If
-        Return
     End Sub
 
     Private Sub ButtonOut2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonOut2.MouseDown
         If CheckBoxFocusTime.Checked = False Then
             ProgOstart2()
         End If
-        Return
     End Sub
 
     Private Sub ButtonOut2_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonOut2.MouseUp
         If CheckBoxFocusTime.Checked = False Then
             ProgOend2()
         End If
-        Return
     End Sub
 
     ''' <summary>
@@ -444,9 +407,8 @@ Partial Public Class Form1
         AP_Command("In2")
         TimeStartF2 = Microsoft.VisualBasic.DateAndTime.Timer
         IOrealCount2 = InOutCount2
-        ProgI2 = "1000000" 'make this really big
+        ProgI2 = 1000000 'make this really big
         TimerProgI2.Enabled = True
-        Return
     End Sub
 
     Private Sub ProgIend2()
@@ -456,16 +418,14 @@ Partial Public Class Form1
         InOutCount2 = IOrealCount2 - 1000 * (TimeEndF2 - TimeStartF2)
         TimerProgI2.Enabled = False
         UpdateFocuscount2()
-        Return
     End Sub
 
     Private Sub ProgOstart2()
         AP_Command("Out2")
         TimeStartF2 = Microsoft.VisualBasic.DateAndTime.Timer
         IOrealCount2 = InOutCount2
-        ProgO2 = "1000000" 'make this really big
+        ProgO2 = 1000000 'make this really big
         TimerProgO2.Enabled = True
-        Return
     End Sub
 
     Private Sub ProgOend2()
@@ -474,17 +434,14 @@ Partial Public Class Form1
         InOutCount2 = IOrealCount2 + 1000 * (TimeEndF2 - TimeStartF2)
         TimerProgO2.Enabled = False
         UpdateFocuscount2()
-        Return
     End Sub
 
     Private Sub ClearLoggingToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ClearLoggingToolStripMenuItem.Click
         TextBox1.Text = ""
-        Return
     End Sub
 
     Private Sub ServoControllerVersionToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ServoControllerVersionToolStripMenuItem.Click
         SendCmdResp(":V#") 'Ask for version
-        Return
     End Sub
 
     ''' <summary>
@@ -527,7 +484,6 @@ Partial Public Class Form1
         ButtonIn2.BackColor = ButtonDefColor
         ButtonOut2.BackColor = ButtonDefColor
         TextBox1.SelectedText = "Guide & Focus stopped" & vbCrLf
-        Return
     End Sub
 
     ''' <summary>
@@ -535,10 +491,7 @@ Partial Public Class Form1
     ''' stays in the port buffer and appears with a later read.
     ''' </summary>
     Private Sub SendCmdResp(ByVal Cmd As String)
-        Dim X As String
-        X = ""
         If SerialPort1.IsOpen Then 'Test for open before write
-            X = ""
             SerialPort1.Write(Cmd) 'Send the command
             Thread.Sleep(ReadDelay)
             ' ReadExisting returns only what has already arrived, so an empty string means nothing
@@ -552,7 +505,6 @@ Partial Public Class Form1
         Else
             TextBox1.SelectedText = "Not connected" & vbCrLf
         End If
-        Return
     End Sub
     ''' <summary>
     ''' Ding mirrors the check mark and makes the end and home handlers play the ding.
@@ -565,7 +517,6 @@ Partial Public Class Form1
             TimedGudingBeepToolStripMenuItem.Checked = False
             Ding = False
         End If
-        Return
     End Sub
     Private Sub ShowAllCOMPortsFoundToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ShowAllCOMPortsFoundToolStripMenuItem.Click
         'Show the com ports detected in the "TextBox1.SelectedText" window -not connected to anything at this point
@@ -575,12 +526,10 @@ Partial Public Class Form1
             Port = Ports(Ports_Index)
             TextBox1.SelectedText = Port & vbCrLf
         Next
-        Return
     End Sub
 
     Private Sub WebSiteInstructionsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles WebSiteInstructionsToolStripMenuItem.Click
         System.Diagnostics.Process.Start("http://instructions.example/agf")
-        Return
     End Sub
 
     Private Sub SetActivehoverColorToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SetActivehoverColorToolStripMenuItem.Click
@@ -592,13 +541,11 @@ Partial Public Class Form1
             ButtonGuideColor = ColorDialog1.Color
             TextBox1.SelectedText = "Color changed" & vbCrLf
         End If
-        Return
     End Sub
 
     Private Sub SaveSettingsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveSettingsToolStripMenuItem.Click
         SaveSettings()
         TextBox1.SelectedText = "Settings saved" & vbCrLf
-        Return
     End Sub
 
     ''' <summary>
@@ -612,7 +559,6 @@ Partial Public Class Form1
         ButtonRecStart.Enabled = False
         Recording = True
         TextBox1.SelectedText = "Recording started" & vbCrLf
-        Return
     End Sub
 
     Private Sub ButtonRecStop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRecStop.Click
@@ -628,7 +574,6 @@ Partial Public Class Form1
         RecordedCmd(RecordedIndex) = "Last"
         RecordedTime(RecordedIndex) = RecordEnd - RecordBegin
         TextBox1.SelectedText = "Recording stopped " & RecordedIndex & " entries" & vbCrLf
-        Return
     End Sub
 
     Private Sub ButtonPlayStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPlayStart.Click
@@ -643,7 +588,6 @@ Partial Public Class Form1
         TimerPlayback.Interval = 10
         TimerPlayback.Enabled = True
         TextBox1.SelectedText = "Playback started " & vbCrLf
-        Return
     End Sub
 
     Private Sub ButtonPlayStop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPlayStop.Click
@@ -653,7 +597,6 @@ Partial Public Class Form1
         Playback = False
         TimerPlayback.Enabled = False
         TextBox1.SelectedText = "Playback stopped " & vbCrLf
-        Return
     End Sub
 
     ''' <summary>
@@ -682,7 +625,6 @@ Partial Public Class Form1
                 TextBox1.SelectedText = "Playback loop " & PlayLoop & vbCrLf
             End If
         End If
-        Return
     End Sub
 
 
@@ -692,7 +634,6 @@ Partial Public Class Form1
         Else
             ShowCommandsSentToolStripMenuItem.Checked = False
         End If
-        Return
     End Sub
 
     Private Sub EnableControllerDebugToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EnableControllerDebugToolStripMenuItem.Click
@@ -704,7 +645,6 @@ Partial Public Class Form1
             SendCmdResp(":D0#")
             EnableControllerDebugToolStripMenuItem.Checked = False
         End If
-        Return
     End Sub
 
     'Shrink and restore
