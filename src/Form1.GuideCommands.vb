@@ -5,15 +5,12 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     Private Sub KeyControl_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles KeyControl.KeyUp
-        Dim KeyCode As String
-        ' The key codes are Windows virtual-key numbers, compared against this string. Each action
-        ' has two keys: an arrow, page or function key, and a numeric keypad key.
-        KeyCode = e.KeyCode
+        ' Each action has two keys: an arrow, page or function key, and a numeric keypad key.
 
         ' While IgnoreKey is set, every key release is dropped until Alt is released.
         If Not IgnoreKey Then
-            Select Case KeyCode
-                Case 40, 98 '2
+            Select Case e.KeyCode
+                Case Keys.Down, Keys.NumPad2
                     ' In timed mode the key clicks the button. Otherwise, releasing the key ends
                     ' the held move and adds its duration to the counter.
                     If CheckBoxSlewTime.Checked Then
@@ -21,49 +18,49 @@ Partial Public Class Form1
                     Else
                         progSend()
                     End If
-                Case 38, 101
+                Case Keys.Up, Keys.NumPad5
                     If CheckBoxSlewTime.Checked Then
                         ButtonN.PerformClick()
                     Else
                         ProgNend()
                     End If
-                Case 39, 99
+                Case Keys.Right, Keys.NumPad3
                     If CheckBoxSlewTime.Checked Then
                         ButtonE.PerformClick()
                     Else
                         progEend()
                     End If
-                Case 37, 97
+                Case Keys.Left, Keys.NumPad1
                     If CheckBoxSlewTime.Checked Then
                         ButtonW.PerformClick()
                     Else
                         progWend()
                     End If
-                Case 33, 100
+                Case Keys.PageUp, Keys.NumPad4
                     If CheckBoxFocusTime.Checked Then
                         ButtonIn.PerformClick()
                     Else
                         ProgIend()
                     End If
-                Case 34, 102
+                Case Keys.PageDown, Keys.NumPad6
                     If CheckBoxFocusTime.Checked Then
                         ButtonOut.PerformClick()
                     Else
                         ProgOend()
                     End If
-                Case 112, 103
+                Case Keys.F1, Keys.NumPad7
                     If CheckBoxFocusTime.Checked Then
                         ButtonIn2.PerformClick()
                     Else
                         ProgIend2()
                     End If
-                Case 113, 105
+                Case Keys.F2, Keys.NumPad9
                     If CheckBoxFocusTime.Checked Then
                         ButtonOut2.PerformClick()
                     Else
                         ProgOend2()
                     End If
-                Case 46, 111
+                Case Keys.Delete, Keys.Divide
                     ' Delete or keypad divide toggles the N/S flip, and the next case does the
                     ' same for E/W with keypad multiply or minus.
                     If CheckBoxFlipNS.Checked Then
@@ -71,36 +68,36 @@ Partial Public Class Form1
                     Else
                         CheckBoxFlipNS.Checked = True
                     End If
-                Case 106, 109 'asterisk & negative
+                Case Keys.Multiply, Keys.Subtract
                     If CheckBoxFlipEW.Checked Then
                         CheckBoxFlipEW.Checked = False
                     Else
                         CheckBoxFlipEW.Checked = True
                     End If
                 ' Keypad 0 zeroes all four counters without moving the mount.
-                Case 96 '0
+                Case Keys.NumPad0
                     ZeroCounterNS()
                     ZeroCounterEW()
                     ZeroCounterFocus()
                     ZeroCounterFocus2()
-                Case 112
+                Case Keys.F1
                     If CheckBoxFocusTime.Checked Then
                         ButtonIn2.PerformClick()
                     Else
                         ProgIend2()
                     End If
-                Case 113
+                Case Keys.F2
                     If CheckBoxFocusTime.Checked Then
                         ButtonOut2.PerformClick()
                     Else
                         ProgOend2()
                     End If
                 ' C, S and X fire the connect, shrink and exit menu items.
-                Case 67 'c
+                Case Keys.C
                     ConnectToolStripMenuItem.PerformClick()
-                Case 83 's
+                Case Keys.S
                     Shrink.PerformClick()
-                Case 88 'x
+                Case Keys.X
                     ExitToolStripMenuItem.PerformClick()
                 ' Any other key stops the timed moves, so one keystroke halts the mount and both
                 ' focusers.
@@ -116,7 +113,7 @@ Partial Public Class Form1
             ' Cleared after every key handled here, matched or not.
             KeyHeld = False
         Else
-            If KeyCode = 18 Then 'alt
+            If e.KeyCode = Keys.Menu Then
                 IgnoreKey = False
             End If
         End If

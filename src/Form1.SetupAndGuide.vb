@@ -561,24 +561,20 @@ ErrHandle:
         If Not IgnoreKey Then
             ' KeyDown repeats while a key is held; KeyHeld lets only the first event start a move.
             If Not KeyHeld Then
-                Dim rv As String
-                ' rv holds the key code as text; the comparisons with numbers convert it back.
-                rv = CStr(e.KeyCode)
-                ' Key code 18 is Keys.Menu, the Alt key; it sets IgnoreKey instead of starting a
-                ' move.
-                If rv = 18 Then
+                ' Keys.Menu is the Alt key; it sets IgnoreKey instead of starting a move.
+                If e.KeyCode = Keys.Menu Then
                     IgnoreKey = True
                 Else
                     IgnoreKey = False
                     If Not CheckBoxSlewTime.Checked Then
-                        Select Case rv
-                            Case 40, 98
+                        Select Case e.KeyCode
+                            Case Keys.Down, Keys.NumPad2
                                 ProgSstart()
-                            Case 38, 101
+                            Case Keys.Up, Keys.NumPad5
                                 ProgNstart()
-                            Case 39, 99
+                            Case Keys.Right, Keys.NumPad3
                                 ProgEstart()
-                            Case 37, 97
+                            Case Keys.Left, Keys.NumPad1
                                 ProgWstart()
                         End Select
                     End If
@@ -587,14 +583,14 @@ ErrHandle:
                     ' The slew and focus key sets do not overlap, so one key starts at most one
                     ' motion.
                     If Not CheckBoxFocusTime.Checked Then
-                        Select Case rv
-                            Case 33, 100
+                        Select Case e.KeyCode
+                            Case Keys.PageUp, Keys.NumPad4
                                 ProgIstart()
-                            Case 34, 102
+                            Case Keys.PageDown, Keys.NumPad6
                                 ProgOstart()
-                            Case 112, 103
+                            Case Keys.F1, Keys.NumPad7
                                 ProgIstart2()
-                            Case 113, 105
+                            Case Keys.F2, Keys.NumPad9
                                 ProgOstart2()
                         End Select
                     End If
