@@ -11,11 +11,9 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim i As Integer = 0
-        Dim j As Integer = 0
         Dim CH As Integer = 0
         Dim Cut As Integer = 0
-        Dim yy As String
+        Dim DeviceName As String
         Dim NumPorts As Integer = 0
         Dim hgt As Integer = 0
         Dim wid As Integer = 0
@@ -26,14 +24,14 @@ Partial Public Class Form1
         Dim rText As String
         Dim rTooltip As String
         Dim ComPort As String
-        Dim alist As List(Of String)
-        Dim yyy As String
+        Dim PortEntries As List(Of String)
+        Dim VersionText As String
 
         'Write App & File version to LabelVer
         LabelVer.Text = "v" + Version
-        yyy = "Version " + Version + Version_Date
-        ToolTip1.SetToolTip(LabelVer, yyy)
-        AboutBox1.LabelVersion.Text = yyy
+        VersionText = "Version " + Version + Version_Date
+        ToolTip1.SetToolTip(LabelVer, VersionText)
+        AboutBox1.LabelVersion.Text = VersionText
 
         'Upgrade Old settings
         If My.Settings.NeedUpgrade Then
@@ -85,33 +83,33 @@ Partial Public Class Form1
         GroupBox1.Enabled = False
         GroupBox5.Enabled = False
 
-        alist = New List(Of String)
+        PortEntries = New List(Of String)
         Try
             ' Get Queries object from root\CIMV2 namespace
             Dim searcher As New ManagementObjectSearcher( _
               "root\CIMV2", "SELECT * FROM Win32_PnPEntity")
             Dim queryCollection As ManagementObjectCollection = searcher.Get
             For Each m As ManagementObject In queryCollection
-                yy = m("Name")
+                DeviceName = m("Name")
                 ' InStr is 1-based, so CH is the position of "(" in a name such as "USB Serial
                 ' Port (COM3)": CH = 17, the first ")" after it gives Cut = 22, and the entry
                 ' becomes "COM3     USB Serial Port".
-                CH = InStr(yy, "(COM", CompareMethod.Binary)
+                CH = InStr(DeviceName, "(COM", CompareMethod.Binary)
                 ' Devices whose Status is not "OK" are treated as having no COM port and are left
                 ' out.
                 If m("Status") <> "OK" Then CH = 0
                 If CH > 0 Then
-                    Cut = InStr(CH, yy, ")", CompareMethod.Binary)
+                    Cut = InStr(CH, DeviceName, ")", CompareMethod.Binary)
                     ' The port name goes first, followed by five spaces, so Connect can take it
                     ' back with Left(..., 6) and Trim. Trim also drops the space before "(".
-                    alist.Add((Mid(yy, CH + 1, Cut - CH - 1) + "     " + Trim(Mid(yy, 1, CH - 1))))
+                    PortEntries.Add(Mid(DeviceName, CH + 1, Cut - CH - 1) + "     " + Trim(Mid(DeviceName, 1, CH - 1)))
                 End If
             Next
             ' Sorted as text, so COM10 comes before COM3.
-            alist.Sort()
+            PortEntries.Sort()
 
-            For CH = 0 To alist.Count - 1
-                ToolStripComboBoxCom.Items.Add(alist.Item(CH))
+            For CH = 0 To PortEntries.Count - 1
+                ToolStripComboBoxCom.Items.Add(PortEntries.Item(CH))
             Next
         Catch
         End Try
@@ -191,7 +189,6 @@ Partial Public Class Form1
 
     Private Function GetLongestItemWidth(ByVal combo As ToolStripComboBox) As Integer
         Dim longest_width As Integer
-        Dim dropdown_width As Integer
         ' The 1×1 bitmap only supplies a Graphics to measure text with.
         Dim bmp As New Bitmap(1, 1)
         Dim g As Graphics = Graphics.FromImage(bmp)
@@ -207,8 +204,7 @@ Partial Public Class Form1
         ' MaxDropDownItems. That is always the case here because of the 255 fixed entries.
         If combo.Items.Count > combo.MaxDropDownItems Then _
             longest_width += SystemInformation.VerticalScrollBarWidth
-        dropdown_width = longest_width
-        Return dropdown_width
+        Return longest_width
     End Function
 
     Private Sub ConnectToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConnectToolStripMenuItem.Click
@@ -217,7 +213,6 @@ Partial Public Class Form1
 
     Private Sub Connect()
         Dim sp As String
-        Dim xd As String
         ' Works for both list formats: "COM3     USB Serial Port" gives "COM3  ", trimmed to
         ' "COM3", and "COM255" fills all six characters. Picking the "_____" separator gives a
         ' name that Open rejects, which lands in ErrHandle.
@@ -238,12 +233,12 @@ Partial Public Class Form1
             If delay > 0 Then
                 TextBox1.SelectedText = "Delaying 1st read by " & CStr(delay) & "ms" + vbCrLf
                 Application.DoEvents()
-                Threading.Thread.Sleep(ComboBoxDelay.SelectedItem)
+                Threading.Thread.Sleep(delay)
             End If
 
             ' Reads and drops whatever is already buffered, so it does not get mixed into the
             ' reply to the ":V#" query sent below.
-            xd = SerialPort1.ReadExisting()
+            SerialPort1.ReadExisting()
             ConnectToolStripMenuItem.Text = "Disconnect"
             TextBox1.SelectedText = "Connected " & SerialPort1.PortName & vbCrLf
             GroupBox1.Enabled = True
@@ -261,9 +256,7 @@ Partial Public Class Form1
             RunFocusMotors.ButtonMotor1.Enabled = True
             RunFocusMotors.ButtonMotor2.Enabled = True
 
-            Dim resp As String
-            resp = ":V#"
-            SendCmdResp(resp)
+            SendCmdResp(":V#")
             ' Needed so the success path does not fall through into ErrHandle.
             Exit Sub
         Else
@@ -292,11 +285,11 @@ ErrHandle:
     End Sub
 
     Private Sub ExitToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
-        Dim answer As String = ""
+        Dim answer As DialogResult
         answer = MessageBox.Show("Save settings?", "AGF AutoGuider Focuser Control", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
 
         Select Case answer
-            Case vbYes
+            Case DialogResult.Yes
                 SaveSettings()
                 ' Moves are stopped while the port is still open to send the stop commands.
                 StopAny()
@@ -305,7 +298,7 @@ ErrHandle:
                 ' what lets No exit without saving.
                 ExitButtonPressed = True
                 Application.Exit()
-            Case vbNo
+            Case DialogResult.No
                 ' SaveSettings closes the Search window for Yes. Closing it ends a running search
                 ' while the port is open, and before Application.Exit disposes this form.
                 If Form_Search.Visible Then Form_Search.Close()
@@ -313,7 +306,7 @@ ErrHandle:
                 If SerialPort1.IsOpen Then SerialPort1.Close()
                 ExitButtonPressed = True
                 Application.Exit()
-            Case vbCancel
+            Case DialogResult.Cancel
                 Exit Sub
         End Select
 
