@@ -650,13 +650,13 @@ Partial Public Class Form1
     'Shrink and restore
     Private Sub Shrink_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Shrink.Click
         Dim Adjust_Group_Box_Height As Integer
-        Dim New_Form_Height As Integer
         Dim New_Form_Width As Integer
+        Dim New_Group_Box_Width As Integer
         Dim TextBoxBottomAnchor As Integer
         ' The recording group box height is how far the lower controls move up when it is hidden.
         Adjust_Group_Box_Height = GroupBox9.Height 'height offset
-        New_Form_Width = 184
-        New_Form_Height = 206
+        New_Group_Box_Width = 184
+        New_Form_Width = 206
         ' Offset between the text box and KeyControl, kept so KeyControl moves together with the
         ' text box.
         TextBoxBottomAnchor = TextBox1.Top - KeyControl.Top
@@ -677,9 +677,9 @@ Partial Public Class Form1
             LabelVer.Visible = False
             GroupBox9.Visible = False
             GroupBox10.Visible = False
-            GroupBox1.Width = New_Form_Width
+            GroupBox1.Width = New_Group_Box_Width
             GroupBox1.Height = GroupBox1.Height - Adjust_Group_Box_Height
-            GroupBox5.Width = New_Form_Width
+            GroupBox5.Width = New_Group_Box_Width
             GroupBox5.Height = GroupBox5.Height
             GroupBox5.Top = GroupBox5.Top - Adjust_Group_Box_Height
             TextBox1.Top = TextBox1.Top - Adjust_Group_Box_Height
@@ -691,7 +691,7 @@ Partial Public Class Form1
             KeyControl.Top = TextBox1.Top - TextBoxBottomAnchor
             Me.Height = Me.Height - Adjust_Group_Box_Height
             ' The shrunken form is 206 px wide and holds group boxes set to 184 px.
-            Me.Width = New_Form_Height 'Annoying arbitrary number
+            Me.Width = New_Form_Width 'Annoying arbitrary number
             Me.Text = "AGF " + LabelVer.Text
             Shrink_Width = True
 

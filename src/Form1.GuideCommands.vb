@@ -245,19 +245,19 @@ Partial Public Class Form1
             DisplayHold = Cmd & " "
         End If
         If Recording Then 'record option
-            Dim vv As Integer
+            Dim Gap As Integer
             If RecordBegin = 0 Then
                 ' Ticks are 100 ns, so dividing by 10000 gives milliseconds. RecordBegin = 0 means
                 ' nothing is recorded yet, so the first recorded command gets a gap of 0. Each
                 ' later one stores the ms since the previous recorded command.
                 RecordBegin = Int(System.DateTime.Now.Ticks / 10000)
-                vv = 0
+                Gap = 0
             Else
                 RecordEnd = Int(System.DateTime.Now.Ticks / 10000)
-                vv = RecordEnd - RecordBegin
+                Gap = RecordEnd - RecordBegin
                 RecordBegin = Int(System.DateTime.Now.Ticks / 10000)
             End If
-            TextBox1.SelectedText = "Recorded " & DisplayHold & command & " " & vv & vbNewLine
+            TextBox1.SelectedText = "Recorded " & DisplayHold & command & " " & Gap & vbNewLine
             ' Both arrays grow together by 1000 slots when full, so RecordedCmd and RecordedTime
             ' keep the same bounds and share one index.
             If RecordedIndex > UBound(RecordedCmd) Then
@@ -265,7 +265,7 @@ Partial Public Class Form1
                 ReDim Preserve RecordedTime(UBound(RecordedTime) + 1000)
             End If
             RecordedCmd(RecordedIndex) = command
-            RecordedTime(RecordedIndex) = vv
+            RecordedTime(RecordedIndex) = Gap
             RecordedIndex += 1
         Else
             ' Playback hides the echo, but the mount's reply is still shown below.

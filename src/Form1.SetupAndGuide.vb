@@ -260,7 +260,7 @@ Partial Public Class Form1
             ' Needed so the success path does not fall through into ErrHandle.
             Exit Sub
         Else
-            If Form_Search.StopSearch Then
+            If Form_Search.SearchRunning Then
                 Form_Search.ButtonStart.PerformClick()
             End If
             ' Stop commands go out while the port is still open. PrevSerialPort is recorded before

@@ -1,9 +1,9 @@
 Public Class Form_Search
     ''' <summary>
-    ''' True while a search is running, despite the name; the Begin/End button toggles it, and every
-    ''' timer handler checks it before starting the next leg.
+    ''' True while a search is running; the Begin/End button toggles it, and every timer handler
+    ''' checks it before starting the next leg.
     ''' </summary>
-    Public StopSearch As Boolean = False
+    Public SearchRunning As Boolean = False
     Dim MoveDir As String
     Dim SlewDur As Integer
     Dim RunColor As Color = Color.White
@@ -20,7 +20,7 @@ Public Class Form_Search
     Private Sub Form_Search_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         ' A running search is ended through the button handler, so the timers stop and the mount
         ' gets "Stop" before the form closes.
-        If StopSearch Then
+        If SearchRunning Then
             ButtonStart.PerformClick()
         End If
         ' Copied back to Form1 so that Load restores them the next time this window opens.
@@ -29,7 +29,7 @@ Public Class Form_Search
     End Sub
 
     Private Sub ButtonStart_Click(sender As Object, e As EventArgs) Handles ButtonStart.Click
-        If StopSearch Then
+        If SearchRunning Then
             Timer1.Enabled = False
             Timer2.Enabled = False
             Timer3.Enabled = False
@@ -43,11 +43,11 @@ Public Class Form_Search
             LabelE.BackColor = NoRunBackColor
             LabelW.ForeColor = NoRunColor
             LabelW.BackColor = NoRunBackColor
-            StopSearch = False
+            SearchRunning = False
             ButtonStart.Text = "Begin"
             ToolStripStatusLabel1.Text = "Search stopped"
         Else
-            StopSearch = True
+            SearchRunning = True
             ButtonStart.Text = "End"
             ' A leg starts at one SlewMs and grows by another SlewMs after each East and each West
             ' leg, so the legs widen in pairs. With 5000: N 5000, E 5000, S 10000, W 10000, N
@@ -73,9 +73,9 @@ Public Class Form_Search
         LabelN.ForeColor = NoRunColor
         LabelN.BackColor = NoRunBackColor
         ' Lets the label change paint and a pending End click run before the blocking Sleep. That
-        ' click clears StopSearch, so no further leg starts.
+        ' click clears SearchRunning, so no further leg starts.
         Application.DoEvents()
-        If StopSearch Then
+        If SearchRunning Then
             Me.Cursor = Cursors.WaitCursor
             ' Blocks the UI thread for the whole pause; clicks wait until it ends.
             Threading.Thread.Sleep(DelayMS.Value)
@@ -96,7 +96,7 @@ Public Class Form_Search
         LabelE.ForeColor = NoRunColor
         LabelE.BackColor = NoRunBackColor
         Application.DoEvents()
-        If StopSearch Then
+        If SearchRunning Then
             Me.Cursor = Cursors.WaitCursor
             Threading.Thread.Sleep(DelayMS.Value)
             Me.Cursor = Cursors.Default
@@ -117,7 +117,7 @@ Public Class Form_Search
         LabelS.ForeColor = NoRunColor
         LabelS.BackColor = NoRunBackColor
         Application.DoEvents()
-        If StopSearch Then
+        If SearchRunning Then
             Me.Cursor = Cursors.WaitCursor
             Threading.Thread.Sleep(DelayMS.Value)
             Me.Cursor = Cursors.Default
@@ -137,7 +137,7 @@ Public Class Form_Search
         LabelW.ForeColor = NoRunColor
         LabelW.BackColor = NoRunBackColor
         Application.DoEvents()
-        If StopSearch Then
+        If SearchRunning Then
             Me.Cursor = Cursors.WaitCursor
             Threading.Thread.Sleep(DelayMS.Value)
             Me.Cursor = Cursors.Default

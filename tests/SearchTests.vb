@@ -31,7 +31,7 @@ Public Class SearchTests
                    Assert.EndsWith("AGF --> Stop" & vbNewLine & "AGF <-- Guide lines all off" & vbCrLf & vbNewLine, f.TextBox1.Text)
                    Assert.Equal("Search stopped", search.ToolStripStatusLabel1.Text)
                    Assert.Equal(SystemColors.Control, search.LabelN.BackColor)
-                   Assert.False(search.Timer1.Enabled Or search.StopSearch)
+                   Assert.False(search.Timer1.Enabled Or search.SearchRunning)
 
                    search.SlewMs.DownButton()
                    search.ButtonStart.PerformClick()
@@ -59,7 +59,7 @@ Public Class SearchTests
                    f.TextBox1.Text = ""
                    Ui.Disconnect()
                    Assert.StartsWith("AGF --> Stop" & vbNewLine & "AGF <-- Guide lines all off", f.TextBox1.Text)
-                   Assert.False(search.Timer1.Enabled Or search.StopSearch Or search.ButtonStart.Enabled)
+                   Assert.False(search.Timer1.Enabled Or search.SearchRunning Or search.ButtonStart.Enabled)
                    search.Close()
                End Sub)
     End Sub
