@@ -28,10 +28,10 @@ Partial Class RunFocusMotors
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me.NumericUpDownDelay = New System.Windows.Forms.NumericUpDown()
         Me.LabelRunTime = New System.Windows.Forms.Label()
-        Me.LabelS = New System.Windows.Forms.Label()
-        Me.LabelW = New System.Windows.Forms.Label()
-        Me.LabelE = New System.Windows.Forms.Label()
-        Me.LabelN = New System.Windows.Forms.Label()
+        Me.LabelOut1 = New System.Windows.Forms.Label()
+        Me.LabelOut2 = New System.Windows.Forms.Label()
+        Me.LabelIn2 = New System.Windows.Forms.Label()
+        Me.LabelIn1 = New System.Windows.Forms.Label()
         Me.NumericUpDownRun = New System.Windows.Forms.NumericUpDown()
         Me.LabelDelay = New System.Windows.Forms.Label()
         Me.ButtonMotor1 = New System.Windows.Forms.Button()
@@ -72,49 +72,49 @@ Partial Class RunFocusMotors
         Me.LabelRunTime.Text = "Motor run time in ms"
         Me.ToolTip1.SetToolTip(Me.LabelRunTime, "1000ms = 1 second")
         '
-        'LabelS
+        'LabelOut1
         '
-        Me.LabelS.AutoSize = True
-        Me.LabelS.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.LabelS.Location = New System.Drawing.Point(71, 17)
-        Me.LabelS.Name = "LabelS"
-        Me.LabelS.Padding = New System.Windows.Forms.Padding(2)
-        Me.LabelS.Size = New System.Drawing.Size(37, 17)
-        Me.LabelS.TabIndex = 39
-        Me.LabelS.Text = "OUT"
+        Me.LabelOut1.AutoSize = True
+        Me.LabelOut1.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.LabelOut1.Location = New System.Drawing.Point(71, 17)
+        Me.LabelOut1.Name = "LabelOut1"
+        Me.LabelOut1.Padding = New System.Windows.Forms.Padding(2)
+        Me.LabelOut1.Size = New System.Drawing.Size(37, 17)
+        Me.LabelOut1.TabIndex = 39
+        Me.LabelOut1.Text = "OUT"
         '
-        'LabelW
+        'LabelOut2
         '
-        Me.LabelW.AutoSize = True
-        Me.LabelW.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.LabelW.Location = New System.Drawing.Point(71, 17)
-        Me.LabelW.Name = "LabelW"
-        Me.LabelW.Padding = New System.Windows.Forms.Padding(2)
-        Me.LabelW.Size = New System.Drawing.Size(37, 17)
-        Me.LabelW.TabIndex = 38
-        Me.LabelW.Text = "OUT"
+        Me.LabelOut2.AutoSize = True
+        Me.LabelOut2.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.LabelOut2.Location = New System.Drawing.Point(71, 17)
+        Me.LabelOut2.Name = "LabelOut2"
+        Me.LabelOut2.Padding = New System.Windows.Forms.Padding(2)
+        Me.LabelOut2.Size = New System.Drawing.Size(37, 17)
+        Me.LabelOut2.TabIndex = 38
+        Me.LabelOut2.Text = "OUT"
         '
-        'LabelE
+        'LabelIn2
         '
-        Me.LabelE.AutoSize = True
-        Me.LabelE.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.LabelE.Location = New System.Drawing.Point(19, 17)
-        Me.LabelE.Name = "LabelE"
-        Me.LabelE.Padding = New System.Windows.Forms.Padding(2)
-        Me.LabelE.Size = New System.Drawing.Size(26, 17)
-        Me.LabelE.TabIndex = 37
-        Me.LabelE.Text = "IN"
+        Me.LabelIn2.AutoSize = True
+        Me.LabelIn2.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.LabelIn2.Location = New System.Drawing.Point(19, 17)
+        Me.LabelIn2.Name = "LabelIn2"
+        Me.LabelIn2.Padding = New System.Windows.Forms.Padding(2)
+        Me.LabelIn2.Size = New System.Drawing.Size(26, 17)
+        Me.LabelIn2.TabIndex = 37
+        Me.LabelIn2.Text = "IN"
         '
-        'LabelN
+        'LabelIn1
         '
-        Me.LabelN.AutoSize = True
-        Me.LabelN.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.LabelN.Location = New System.Drawing.Point(19, 17)
-        Me.LabelN.Name = "LabelN"
-        Me.LabelN.Padding = New System.Windows.Forms.Padding(2)
-        Me.LabelN.Size = New System.Drawing.Size(26, 17)
-        Me.LabelN.TabIndex = 36
-        Me.LabelN.Text = "IN"
+        Me.LabelIn1.AutoSize = True
+        Me.LabelIn1.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.LabelIn1.Location = New System.Drawing.Point(19, 17)
+        Me.LabelIn1.Name = "LabelIn1"
+        Me.LabelIn1.Padding = New System.Windows.Forms.Padding(2)
+        Me.LabelIn1.Size = New System.Drawing.Size(26, 17)
+        Me.LabelIn1.TabIndex = 36
+        Me.LabelIn1.Text = "IN"
         '
         'NumericUpDownRun
         '
@@ -182,8 +182,8 @@ Partial Class RunFocusMotors
         '
         'GroupBox1
         '
-        Me.GroupBox1.Controls.Add(Me.LabelN)
-        Me.GroupBox1.Controls.Add(Me.LabelS)
+        Me.GroupBox1.Controls.Add(Me.LabelIn1)
+        Me.GroupBox1.Controls.Add(Me.LabelOut1)
         Me.GroupBox1.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.GroupBox1.Location = New System.Drawing.Point(22, 99)
         Me.GroupBox1.Name = "GroupBox1"
@@ -194,8 +194,8 @@ Partial Class RunFocusMotors
         '
         'GroupBox2
         '
-        Me.GroupBox2.Controls.Add(Me.LabelE)
-        Me.GroupBox2.Controls.Add(Me.LabelW)
+        Me.GroupBox2.Controls.Add(Me.LabelIn2)
+        Me.GroupBox2.Controls.Add(Me.LabelOut2)
         Me.GroupBox2.Font = New System.Drawing.Font("Verdana", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.GroupBox2.Location = New System.Drawing.Point(169, 99)
         Me.GroupBox2.Name = "GroupBox2"
@@ -239,10 +239,10 @@ Partial Class RunFocusMotors
 End Sub
     Friend WithEvents TimerMotor1 As System.Windows.Forms.Timer
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
-    Friend WithEvents LabelS As System.Windows.Forms.Label
-    Friend WithEvents LabelW As System.Windows.Forms.Label
-    Friend WithEvents LabelE As System.Windows.Forms.Label
-    Friend WithEvents LabelN As System.Windows.Forms.Label
+    Friend WithEvents LabelOut1 As System.Windows.Forms.Label
+    Friend WithEvents LabelOut2 As System.Windows.Forms.Label
+    Friend WithEvents LabelIn2 As System.Windows.Forms.Label
+    Friend WithEvents LabelIn1 As System.Windows.Forms.Label
     Friend WithEvents NumericUpDownRun As System.Windows.Forms.NumericUpDown
     Friend WithEvents LabelDelay As System.Windows.Forms.Label
     Friend WithEvents NumericUpDownDelay As System.Windows.Forms.NumericUpDown

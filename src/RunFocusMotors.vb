@@ -91,8 +91,8 @@ Public Class RunFocusMotors
             TimerMotor1.Enabled = True
             ButtonMotor1.Text = "Stop Motor 1"
             Motor1Run = True
-            LabelN.ForeColor = RunColor
-            LabelN.BackColor = RunBackColor
+            LabelIn1.ForeColor = RunColor
+            LabelIn1.BackColor = RunBackColor
         Else
             ' The timers go off first so that no tick can send another move after this stop.
             TimerMotor1.Enabled = False
@@ -100,15 +100,15 @@ Public Class RunFocusMotors
             Form1.AP_Command(M1cmds(1)) 'Stop command after disabling timers
             ButtonMotor1.Text = "Start Motor 1"
             Motor1Run = False
-            LabelN.ForeColor = NoRunColor
-            LabelN.BackColor = NoRunBackColor
-            LabelS.ForeColor = NoRunColor
-            LabelS.BackColor = NoRunBackColor
+            LabelIn1.ForeColor = NoRunColor
+            LabelIn1.BackColor = NoRunBackColor
+            LabelOut1.ForeColor = NoRunColor
+            LabelOut1.BackColor = NoRunBackColor
         End If
     End Sub
 
     ''' <summary>
-    ''' Mirrors ButtonMotor1_Click with motor 2's commands, timers and the LabelE/LabelW lamps.
+    ''' Mirrors ButtonMotor1_Click with motor 2's commands, timers and the LabelIn2/LabelOut2 lamps.
     ''' </summary>
     Private Sub ButtonMotor2_Click(sender As Object, e As EventArgs) Handles ButtonMotor2.Click
         If Motor2Run = False Then
@@ -118,18 +118,18 @@ Public Class RunFocusMotors
             TimerMotor2.Enabled = True
             ButtonMotor2.Text = "Stop Motor 2"
             Motor2Run = True
-            LabelE.ForeColor = RunColor
-            LabelE.BackColor = RunBackColor
+            LabelIn2.ForeColor = RunColor
+            LabelIn2.BackColor = RunBackColor
         Else
             TimerMotor2.Enabled = False
             TimerMotor2Delay.Enabled = False
             Form1.AP_Command(M2cmds(1))  'Stop command after disabling the timers
             ButtonMotor2.Text = "Start Motor 2"
             Motor2Run = False
-            LabelE.ForeColor = NoRunColor
-            LabelE.BackColor = NoRunBackColor
-            LabelW.ForeColor = NoRunColor
-            LabelW.BackColor = NoRunBackColor
+            LabelIn2.ForeColor = NoRunColor
+            LabelIn2.BackColor = NoRunBackColor
+            LabelOut2.ForeColor = NoRunColor
+            LabelOut2.BackColor = NoRunBackColor
         End If
     End Sub
 
@@ -161,24 +161,24 @@ Public Class RunFocusMotors
     End Sub
 
     Private Sub SetM1indicator()
-        ' The lit lamp follows the command just sent: LabelN for In, LabelS for Out, and both dark
-        ' on a stop.
+        ' The lit lamp follows the command just sent: LabelIn1 for In, LabelOut1 for Out, and both
+        ' dark on a stop.
         Select Case M1cmds(M1index)
             Case "In"
-                LabelN.ForeColor = RunColor
-                LabelN.BackColor = RunBackColor
-                LabelS.ForeColor = NoRunColor
-                LabelS.BackColor = NoRunBackColor
+                LabelIn1.ForeColor = RunColor
+                LabelIn1.BackColor = RunBackColor
+                LabelOut1.ForeColor = NoRunColor
+                LabelOut1.BackColor = NoRunBackColor
             Case "Out"
-                LabelN.ForeColor = NoRunColor
-                LabelN.BackColor = NoRunBackColor
-                LabelS.ForeColor = RunColor
-                LabelS.BackColor = RunBackColor
+                LabelIn1.ForeColor = NoRunColor
+                LabelIn1.BackColor = NoRunBackColor
+                LabelOut1.ForeColor = RunColor
+                LabelOut1.BackColor = RunBackColor
             Case Else
-                LabelN.ForeColor = NoRunColor
-                LabelN.BackColor = NoRunBackColor
-                LabelS.ForeColor = NoRunColor
-                LabelS.BackColor = NoRunBackColor
+                LabelIn1.ForeColor = NoRunColor
+                LabelIn1.BackColor = NoRunBackColor
+                LabelOut1.ForeColor = NoRunColor
+                LabelOut1.BackColor = NoRunBackColor
         End Select
     End Sub
 
@@ -203,20 +203,20 @@ Public Class RunFocusMotors
     Private Sub SetM2indicator()
         Select Case M2cmds(M2index)
             Case "In2"
-                LabelE.ForeColor = RunColor
-                LabelE.BackColor = RunBackColor
-                LabelW.ForeColor = NoRunColor
-                LabelW.BackColor = NoRunBackColor
+                LabelIn2.ForeColor = RunColor
+                LabelIn2.BackColor = RunBackColor
+                LabelOut2.ForeColor = NoRunColor
+                LabelOut2.BackColor = NoRunBackColor
             Case "Out2"
-                LabelE.ForeColor = NoRunColor
-                LabelE.BackColor = NoRunBackColor
-                LabelW.ForeColor = RunColor
-                LabelW.BackColor = RunBackColor
+                LabelIn2.ForeColor = NoRunColor
+                LabelIn2.BackColor = NoRunBackColor
+                LabelOut2.ForeColor = RunColor
+                LabelOut2.BackColor = RunBackColor
             Case Else
-                LabelE.ForeColor = NoRunColor
-                LabelE.BackColor = NoRunBackColor
-                LabelW.ForeColor = NoRunColor
-                LabelW.BackColor = NoRunBackColor
+                LabelIn2.ForeColor = NoRunColor
+                LabelIn2.BackColor = NoRunBackColor
+                LabelOut2.ForeColor = NoRunColor
+                LabelOut2.BackColor = NoRunBackColor
         End Select
     End Sub
 

@@ -16,10 +16,10 @@ Public Class RunFocusMotorsTests
                    Dim motors = MotorsWindow()
                    motors.ButtonMotor1.PerformClick()
                    Assert.Equal("Stop Motor 1", motors.ButtonMotor1.Text)
-                   Assert.Equal(Color.Red, motors.LabelN.BackColor)
+                   Assert.Equal(Color.Red, motors.LabelIn1.BackColor)
                    Ui.AwaitText("Focus 1 runs out")
-                   Assert.Equal(Color.Red, motors.LabelS.BackColor)
-                   Assert.Equal(SystemColors.Control, motors.LabelN.BackColor)
+                   Assert.Equal(Color.Red, motors.LabelOut1.BackColor)
+                   Assert.Equal(SystemColors.Control, motors.LabelIn1.BackColor)
                    Dim cycle = Diagnostics.Stopwatch.StartNew()
                    Ui.PumpUntil(Function() f.TextBox1.Text.Split({"Focus 1 runs in"}, StringSplitOptions.None).Length = 3)
                    ' Run and pause, each at least their times plus the command's answer.
@@ -29,7 +29,7 @@ Public Class RunFocusMotorsTests
                    motors.ButtonMotor1.PerformClick()
                    Assert.EndsWith("Focus 1 stopped" & vbCrLf & vbNewLine, f.TextBox1.Text)
                    Assert.False(motors.Motor1Run Or motors.TimerMotor1.Enabled Or motors.TimerMotor1Delay.Enabled)
-                   Assert.Equal(SystemColors.Control, motors.LabelN.BackColor)
+                   Assert.Equal(SystemColors.Control, motors.LabelIn1.BackColor)
                    Assert.Equal("Start Motor 1", motors.ButtonMotor1.Text)
                End Sub)
     End Sub
